@@ -11,12 +11,12 @@ Module SSHModule
     '
     '----------------------------------------------------------------
     ' SSH setting
-    Private sshHost As String = "203.0.113.10"
+    Private sshHost As String = ConfigurationManager.AppSettings("sshHost")
     Private sshUserName As String = "ssh_user"
     Private sshUserPw As String = "YOUR_SSH_PASSWORD"
     Private sshPort As Byte = 22
     ' Port forwarding setting
-    Private sqlHost As String = "10.9.218.4"
+    Private sqlHost As String = ConfigurationManager.AppSettings("sqlHost")
     Private sqlPort As Int16 = 3306
     Private sqlDB As String = "welnodex"
     Private sqlUserName As String = "db_user"

@@ -18,7 +18,7 @@ Module mySQLModule
     'MySQL 명령 관련 변수
 
     ' server setting --------------------------------------------
-    Private Const LocalHostIP = "192.168.0.250"
+    Private LocalHostIP As String = ConfigurationManager.AppSettings("LocalHostIP")
     Private Const UserName = "root"
     Private Const UserPasswrod = "YOUR_DB_PASSWORD"
     '-------------------------------------------------------------
