@@ -156,7 +156,7 @@ Module SSHModule
                 End If
                 For i = 0 To driver - 1
                     sDBType = sqlData.GetDataTypeName(i)
-                    If sDBType = "DATE" Then
+                    If sDBType = "DATE" And Not sqlData.IsDBNull(i) Then
                         rValue = sqlData.GetDateTime(i)
                     Else
                         rValue = sqlData.GetValue(i)

@@ -72,7 +72,7 @@ Public Class Driver
             con.Open()
             Using reader = New MySqlCommand(text, con).ExecuteReader()
                 While reader.Read()
-                    result.Add(Enumerable.Range(0, reader.FieldCount).Select(Function(i) If(reader.IsDBNull(i), Nothing, reader.GetString(i))).ToArray())
+                    result.Add(Enumerable.Range(0, reader.FieldCount).Select(Function(i) If(reader.IsDBNull(i), Nothing, CStr(reader.GetValue(i)))).ToArray())
                 End While
             End Using
         End Using
