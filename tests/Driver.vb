@@ -14,7 +14,6 @@ Public Class Driver
     Implements IDisposable
 
     Public ReadOnly Form As Form
-    Public ReadOnly Messages As New List(Of String)
 
     Public Sub New()
         Sql(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "testdata.sql")))
@@ -34,22 +33,33 @@ Public Class Driver
     ''' Presses the button and returns the texts of the message boxes it showed, closing each.
     ''' </summary>
     Public Function Press(buttonName As String) As List(Of String)
-        Messages.Clear()
+        Dim messages As New List(Of String)
         Dim closed As New List(Of Form)
         Dim closer As New Timer With {.Interval = 100}
         AddHandler closer.Tick,
             Sub()
                 For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Form AndAlso Not closed.Contains(f)).ToList()
                     closed.Add(box)
-                    Messages.Add(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
+                    messages.Add(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
                     box.Close()
                 Next
             End Sub
         closer.Start()
         CType(Form.Controls(buttonName), Button).PerformClick()
         closer.Dispose()
-        Return Messages
+        Return messages
     End Function
+
+    ''' <summary>
+    ''' Loads the packing and the slips of the day and converts them, as a user does before saving or
+    ''' writing the registration rows.
+    ''' </summary>
+    Public Sub Convert(day As Date)
+        PickDate(day)
+        Press("btnPack")
+        Press("btnState")
+        Assert.Empty(Press("btnConversion"))
+    End Sub
 
     ''' <summary>
     ''' The grid's rows as text, without its empty new-row line.

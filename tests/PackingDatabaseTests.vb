@@ -12,13 +12,6 @@ Public Class PackingDatabaseTests
         Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AuthData", name)
     End Function
 
-    Private Shared Sub Convert(driver As Driver)
-        driver.PickDate(PackDay)
-        driver.Press("btnPack")
-        driver.Press("btnState")
-        Assert.Empty(driver.Press("btnConversion"))
-    End Sub
-
     <Fact>
     Public Sub GeneralShipmentsSplitTheirSerialsIntoRows()
         Using driver As New Driver()
@@ -62,7 +55,7 @@ Public Class PackingDatabaseTests
     <Fact>
     Public Sub ConversionDropsPackedRowsWithASlipAndLooksUpTheModel()
         Using driver As New Driver()
-            Convert(driver)
+            driver.Convert(PackDay)
             Dim rows = driver.Rows("dgvConver")
             ' 100000000003 has a slip. The model goes by the serial's 1st, 2nd and 11th characters,
             ' never an item named 장비.
@@ -102,7 +95,7 @@ Public Class PackingDatabaseTests
     Public Sub ConvertedRowsAreWrittenAsCsv()
         Using driver As New Driver()
             File.Delete(CsvFile("Auth_P_2026-12-01.csv"))
-            Convert(driver)
+            driver.Convert(PackDay)
             Assert.Equal({"변환 완료!"}, driver.Press("btncsv"))
             Dim lines = File.ReadAllLines(CsvFile("Auth_P_2026-12-01.csv"))
             Assert.Equal(5, lines.Length)
@@ -113,7 +106,7 @@ Public Class PackingDatabaseTests
     <Fact>
     Public Sub ResetClearsTheGridsAndFreesTheCalendar()
         Using driver As New Driver()
-            Convert(driver)
+            driver.Convert(PackDay)
             driver.PickDate(ShipDay)
             Assert.False(driver.CalendarEnabled())
             driver.Press("btnReset")

@@ -26,14 +26,12 @@ Public Class RegistrationTests
     <Fact>
     Public Sub ConvertedRowsAreSaved()
         Using driver As New Driver()
-            driver.PickDate(New Date(2026, 12, 1))
-            driver.Press("btnPack")
-            driver.Press("btnState")
-            driver.Press("btnConversion")
+            driver.Convert(New Date(2026, 12, 1))
             Assert.Equal({"저장 완료 !"}, driver.Press("btnPSave"))
-            Assert.Equal({"110000000011", "130000000023", "510000000021", "520000000022"}, Saved("2026-12-01").Select(Function(r) r(4)))
+            Dim rows = Saved("2026-12-01")
+            Assert.Equal({"110000000011", "130000000023", "510000000021", "520000000022"}, rows.Select(Function(r) r(4)))
             Assert.Equal({"ITEM-11", "MAXIMUM White", Nothing, "100000000001", "110000000011", Nothing, Nothing, Nothing, "0", "2026-11-20", "2026-12-01",
-                          Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing}, Saved("2026-12-01")(0))
+                          Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing}, rows(0))
         End Using
     End Sub
 
