@@ -6,7 +6,7 @@ Public Class RegistrationTests
                                       "manufacture_date,buy_date,sales_store,sales_order_no,order_name,recipient_name,order_hp,order_address,note"
 
     Private Shared Function Saved(buyDate As String) As List(Of String())
-        Return Driver.Sql("SELECT " & Columns & " FROM welnodex.fm_genuine WHERE buy_date = '" & buyDate & "' ORDER BY body_sn")
+        Return Driver.Sql("SELECT " & Columns & " FROM welnodex.fm_genuine ORDER BY body_sn").Where(Function(r) r(10) = buyDate).ToList()
     End Function
 
     <Fact>
