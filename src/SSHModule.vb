@@ -44,7 +44,10 @@ Module SSHModule
             sshClient.Connect()
             sshClient.AddForwardedPort(portForwarded)
             portForwarded.Start()
-            DBOpen()
+            If Not DBOpen() Then
+                sshClient.Disconnect()
+                Return False
+            End If
         Catch ex As Exception
             MsgBox("ssh on 오류 발생 : " & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             ' If forwarding or the open fails, the session is dropped so the next call starts from

@@ -277,17 +277,13 @@ Public Class mainform
         If PackOk And StateOk Then
             Dim PackRcntC As Integer = dgvPack.Rows.Count - 2
             For rCntC As Integer = 0 To PackRcntC
-                ' This is recomputed for every packing row because matched slip rows are removed
-                ' from dgvState below.
                 Dim stateRcntC As Short = dgvState.Rows.Count - 2
                 Dim stBool As Boolean = True
-                ' The backwards loop keeps RemoveAt from skipping the row that moves into the
-                ' removed slot.
                 For RCntC1 As Integer = stateRcntC To 0 Step -1
                     If dgvPack.Rows(rCntC).Cells(0).Value = dgvState.Rows(RCntC1).Cells(0).Value Then
-                        ' This consumes dgvState. A later packing row with the same code finds no
-                        ' match, and a second conversion without reloading slips sees fewer rows.
-                        dgvState.Rows.RemoveAt(RCntC1)
+                        ' A matched slip row is hidden, not removed, so a later packing row with the
+                        ' same code, or a second conversion, still finds it.
+                        dgvState.Rows(RCntC1).Visible = False
                         stBool = False
                     End If
                 Next
@@ -393,7 +389,8 @@ Public Class mainform
         dgvNormal.Rows.Clear()
         mcDate.Enabled = False
         ' The anchor row takes the text before the first "/" as senu and the text after it as
-        ' rest. A rest with no "/" becomes a row of its own. A serial without any "/" therefore
+        ' rest. A rest with a "/" is split the same way again, and a rest with no "/" becomes a
+        ' row of its own. A serial without any "/" therefore
         ' appears twice, and GROUP BY a.senu folds the copies into one row. The 19 output columns
         ' must match NcolCount and the dgvNormal columns.
         Dim stNSearch As String = "WITH RECURSIVE Certif AS ( " &
@@ -407,8 +404,8 @@ Public Class mainform
                                   "AND LENGTH(ortbl.Serial_Number) > 11 And LEFT(ortbl.Serial_Number,1) < '6' " &
                                   "AND ortbl.Shipment_Date = '" & mcDate.SelectionStart & "' " &
                                   "UNION ALL " &
-                                  "SELECT orco, acna, orna, rena, phnu, adre,ref,shda, itco, itna,itcu,innu, paco, senu, rest, LEVEL + 1 " &
-                                  "FROM Certif WHERE LOCATE('/', senu) > 0 " &
+                                  "SELECT orco, acna, orna, rena, phnu, adre,ref,shda, itco, itna,itcu,innu, paco, SUBSTRING_INDEX(rest, '/', 1), SUBSTRING(rest, LOCATE('/', rest) + 1), LEVEL + 1 " &
+                                  "FROM Certif WHERE LOCATE('/', rest) > 0 " &
                                   "UNION ALL " &
                                   "SELECT orco, acna, orna, rena, phnu, adre,ref,shda, itco, itna,itcu,innu, paco, rest AS senu, '', LEVEL + 1 " &
                                   "FROM Certif WHERE LOCATE('/', rest) = 0 AND rest != '' ), " &

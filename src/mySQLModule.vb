@@ -104,9 +104,11 @@ Module mySQLModule
             sqlCmd.CommandText = cmdStr
             sqlCmd.Connection = sqlCon
             Dim sRet As String = sqlCmd.ExecuteScalar
+            DBClose()
             DBQueryScalar = sRet
         Catch ex As Exception
             MsgBox("MySQL Command Error:" & vbCrLf & Err.Description)
+            DBClose()
             DBQueryScalar = "False"
         End Try
     End Function
@@ -139,7 +141,7 @@ Module mySQLModule
                 End If
                 For i = 0 To driver - 1
                     sDBType = sqlData.GetDataTypeName(i)
-                    If sDBType = "DATE" Then
+                    If sDBType = "DATE" And Not sqlData.IsDBNull(i) Then
                         rValue = sqlData.GetDateTime(i)
                     Else
                         rValue = sqlData.GetValue(i)

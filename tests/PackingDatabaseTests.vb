@@ -18,8 +18,8 @@ Public Class PackingDatabaseTests
             driver.PickDate(ShipDay)
             Assert.Empty(driver.Press("btnNormal"))
             Dim rows = driver.Rows("dgvNormal")
-            ' Two serials of ORD-21 and one of ORD-22; ORD-23's serial starts with 6 and is left out.
-            Assert.Equal({"110000000211", "110000000212", "130000000221"}, rows.Select(Function(r) r(5)).OrderBy(Function(s) s))
+            ' Three serials of ORD-21 and one of ORD-22; ORD-23's serial starts with 6 and is left out.
+            Assert.Equal({"110000000211", "110000000212", "110000000213", "130000000221"}, rows.Select(Function(r) r(5)).OrderBy(Function(s) s))
             Assert.Equal({"", "ITEM-11", "MAXIMUM White", "INV-21", "100000000021", "110000000211", "F-211", "E-211", "", "KR", "2026-11-25", "2026-12-02",
                           "Store A", "ORD-21", "Kim", "Lee", "010-1111-2222", "Seoul, Gangnam ""1""", "gift"}, rows.Single(Function(r) r(5) = "110000000211"))
             Assert.Equal({"US", "2026-11-26"}, rows.Single(Function(r) r(5) = "110000000212").Skip(9).Take(2))
@@ -39,7 +39,9 @@ Public Class PackingDatabaseTests
                           ({"100000000003", "2026-12-01", "110000000031", "1", "2026-11-22"}),
                           ({"500000000002", "2026-12-01", "510000000021", "1", "2026-11-11"}),
                           ({"500000000002", "2026-12-01", "520000000022", "1", "2026-11-12"}),
-                          ({"500000000002", "2026-12-01", "130000000023", "1", "2026-11-13"})}, driver.Rows("dgvPack"))
+                          ({"500000000002", "2026-12-01", "130000000023", "1", "2026-11-13"}),
+                          ({"100000000005", "2026-12-01", "110000000051", "1", "2026-11-24"}),
+                          ({"100000000005", "2026-12-01", "110000000052", "1", "2026-11-24"})}, driver.Rows("dgvPack"))
         End Using
     End Sub
 
@@ -48,7 +50,7 @@ Public Class PackingDatabaseTests
         Using driver As New Driver()
             driver.PickDate(PackDay)
             Assert.Empty(driver.Press("btnState"))
-            Assert.Equal({({"100000000003", "ORD-11", "110000000031"})}, driver.Rows("dgvState"))
+            Assert.Equal({({"100000000003", "ORD-11", "110000000031"}), ({"100000000005", "ORD-12", "110000000051"})}, driver.Rows("dgvState"))
         End Using
     End Sub
 
@@ -57,11 +59,14 @@ Public Class PackingDatabaseTests
         Using driver As New Driver()
             driver.Convert(PackDay)
             Dim rows = driver.Rows("dgvConver")
-            ' 100000000003 has a slip. The model goes by the serial's 1st, 2nd and 11th characters,
-            ' never an item named 장비.
+            ' 100000000003 has a slip, and so has 100000000005 for both of its rows. The model goes by
+            ' the serial's 1st, 2nd and 11th characters, never an item named 장비.
             Assert.Equal({"", "ITEM-11", "MAXIMUM White", "", "100000000001", "110000000011", "", "", "", "0", "2026-11-20", "2026-12-01",
                           "", "", "", "", "", "", ""}, rows(0))
             Assert.Equal({"510000000021 ITEM-512", "520000000022 ITEM-522", "130000000023 ITEM-132"}, rows.Skip(1).Select(Function(r) r(5) & " " & r(1)))
+            ' A second press, with the same slips, gives the same rows.
+            Assert.Empty(driver.Press("btnConversion"))
+            Assert.Equal(rows, driver.Rows("dgvConver"))
         End Using
     End Sub
 
@@ -87,7 +92,7 @@ Public Class PackingDatabaseTests
                          "manufacture_date,buy_date,sales_store,sales_order_no,order_name,recipient_name,order_hp,order_address,note", lines(0))
             Assert.Contains(",ITEM-11,MAXIMUM White,INV-21,100000000021,110000000211,F-211,E-211,,KR,2026-11-25,2026-12-02," &
                             "Store A,ORD-21,Kim,Lee,010-1111-2222,""Seoul, Gangnam """"1"""""",gift", lines)
-            Assert.Equal(4, lines.Length)
+            Assert.Equal(5, lines.Length)
         End Using
     End Sub
 

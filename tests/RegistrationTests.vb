@@ -16,10 +16,10 @@ Public Class RegistrationTests
             driver.Press("btnNormal")
             Assert.Equal({"저장 완료 !"}, driver.Press("btnNSave"))
             Dim rows = Saved("2026-12-02")
-            Assert.Equal(3, rows.Count)
+            Assert.Equal(4, rows.Count)
             Assert.Equal({"ITEM-11", "MAXIMUM White", "INV-21", "100000000021", "110000000211", "F-211", "E-211", Nothing, "KR", "2026-11-25", "2026-12-02",
                           "Store A", "ORD-21", "Kim", "Lee", "010-1111-2222", "Seoul, Gangnam ""1""", "gift"}, rows(0))
-            Assert.Equal({Nothing, Nothing}, rows(2).Skip(8).Take(2))
+            Assert.Equal({Nothing, Nothing}, rows(3).Skip(8).Take(2))
         End Using
     End Sub
 
