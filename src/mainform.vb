@@ -88,7 +88,8 @@ Public Class mainform
                     Else
                         DBSearchP = "SELECT date(P3_DateTime) FROM telranorTesterDB.telranorCartridgeTbl WHERE Product_SN = '" & MySqlHelper.EscapeString(PSN) & "'"
                     End If
-                    Dim SubDate As String = mySQLModule.DBQueryScalar(DBSearchP)
+                    ' A serial with no production record gets an empty date, saved later as NULL.
+                    Dim SubDate As String = If(mySQLModule.DBQueryScalar(DBSearchP), String.Empty)
                     ' The new row goes to the end of the grid, beyond the loop's start index. It
                     ' keeps the packing code and packing date of the row being split.
                     dgvPack.Rows.Add(PackCode, PackDate, PSN, 1, SubDate)

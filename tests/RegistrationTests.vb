@@ -32,6 +32,8 @@ Public Class RegistrationTests
             Assert.Equal({"110000000011", "130000000023", "510000000021", "520000000022"}, rows.Select(Function(r) r(4)))
             Assert.Equal({"ITEM-11", "MAXIMUM White", Nothing, "100000000001", "110000000011", Nothing, Nothing, Nothing, "0", "2026-11-20", "2026-12-01",
                           Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing}, rows(0))
+            ' 520000000022 has no production record.
+            Assert.Null(rows(3)(9))
         End Using
     End Sub
 

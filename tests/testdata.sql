@@ -18,7 +18,7 @@ INSERT INTO telranorTesterDB.telranorSalesPackingTbl VALUES
 ('100000000005', '2026-12-01 12:00:00', '110000000051/110000000052', 2, '', 0);
 
 -- 510000000021 and 130000000023 stand in both tables, with other dates, so the table each is
--- read from shows.
+-- read from shows; 520000000022 has no production record.
 INSERT INTO telranorTesterDB.telranorCartridgeTbl VALUES
 ('100000000001', 'KR', '2026-11-20 08:00:00'),
 ('100000000003', 'KR', '2026-11-22 08:00:00'),
@@ -32,7 +32,6 @@ INSERT INTO telranorTesterDB.telranorCartridgeTbl VALUES
 INSERT INTO telranorTesterDB.telranorNonTDTbl VALUES
 ('500000000002', 'KR', '2026-11-21 08:00:00'),
 ('510000000021', 'KR', '2026-11-11 08:00:00'),
-('520000000022', 'KR', '2026-11-12 08:00:00'),
 ('130000000023', 'KR', '2026-10-02 08:00:00');
 INSERT INTO telranorTesterDB.telranorDeviceTbl VALUES
 ('110000000212', 'US', '2026-11-26 08:00:00');
