@@ -391,9 +391,9 @@ Public Class mainform
         mcDate.Enabled = False
         ' The anchor row takes the text before the first "/" as senu and the text after it as
         ' rest. A rest with a "/" is split the same way again, and a rest with no "/" becomes a
-        ' row of its own. A serial without any "/" therefore
-        ' appears twice, and GROUP BY a.senu folds the copies into one row. The 19 output columns
-        ' must match NcolCount and the dgvNormal columns.
+        ' row of its own. A serial without any "/" therefore appears twice, and GROUP BY a.senu
+        ' folds the copies into one row. The 19 output columns must match NcolCount and the
+        ' dgvNormal columns.
         Dim stNSearch As String = "WITH RECURSIVE Certif AS ( " &
                                   "SELECT ortbl.Order_Code AS orco, ortbl.Account_Name AS acna, ortbl.Orderer_Name AS orna, ortbl.Receiver_Name AS rena, " &
                                   "ortbl.Phone_Number AS phnu, ortbl.Address AS adre, ortbl.Refer AS ref, ortbl.Shipment_Date AS shda, " &
