@@ -142,22 +142,22 @@ Module SSHModule
             Dim sqlData As MySqlClient.MySqlDataReader
             sqlData = sqlCmd.ExecuteReader
 
-            Dim driver As Integer 'parameter
+            Dim fieldCount As Integer
             Dim sDBType As String
             Dim rValue As Object
             Dim init As Boolean = True
-            driver = sqlData.FieldCount
+            fieldCount = sqlData.FieldCount
             Dim ik As UInt64
             While sqlData.Read
                 If init = True Then
                     ' The layout matches sqlDataQuery: cells run row after row, and each row adds
                     ' FieldCount slots.
-                    ReDim sshDataQuery(driver - 1)
+                    ReDim sshDataQuery(fieldCount - 1)
                     init = False
                 Else
-                    ReDim Preserve sshDataQuery(UBound(sshDataQuery) + driver)
+                    ReDim Preserve sshDataQuery(UBound(sshDataQuery) + fieldCount)
                 End If
-                For i = 0 To driver - 1
+                For i = 0 To fieldCount - 1
                     sDBType = sqlData.GetDataTypeName(i)
                     If sDBType = "DATE" And Not sqlData.IsDBNull(i) Then
                         rValue = sqlData.GetDateTime(i)

@@ -20,7 +20,7 @@ Module mySQLModule
     ' server setting --------------------------------------------
     Private LocalHostIP As String = ConfigurationManager.AppSettings("LocalHostIP")
     Private Const UserName = "root"
-    Private Const UserPasswrod = "YOUR_DB_PASSWORD"
+    Private Const UserPassword = "YOUR_DB_PASSWORD"
     '-------------------------------------------------------------
 
     Private sqlData As MySqlClient.MySqlDataReader
@@ -37,7 +37,7 @@ Module mySQLModule
     Public Const PlistDB As String = "telranorTesterDB.telranorProdList"
 
     Dim DataBaseName As String = "telranorOrderTestDB"
-    Dim Conn As String = "Server=" & LocalHostIP & ";DataBase=" & DataBaseName & ";user=" & UserName & ";password=" + UserPasswrod + ";"
+    Dim Conn As String = "Server=" & LocalHostIP & ";DataBase=" & DataBaseName & ";user=" & UserName & ";password=" + UserPassword + ";"
     Dim sqlCon As MySqlConnection = New MySqlClient.MySqlConnection(Conn)
     Dim sqlCmd As New MySqlCommand
     ''' <summary>
@@ -124,22 +124,22 @@ Module mySQLModule
             sqlCmd.Connection = sqlCon
             sqlData = sqlCmd.ExecuteReader
 
-            Dim driver As Integer 'parameter
+            Dim fieldCount As Integer
             Dim sDBType As String
             Dim rValue As Object
             Dim init As Boolean = True
-            driver = sqlData.FieldCount
+            fieldCount = sqlData.FieldCount
             Dim ik As UInt64
             While sqlData.Read
                 If init = True Then
                     ' The first row sizes the array to one row. Each later row adds FieldCount
                     ' slots and keeps earlier cells, so with 4 columns UBound is 11 after 3 rows.
-                    ReDim sqlDataQuery(driver - 1)
+                    ReDim sqlDataQuery(fieldCount - 1)
                     init = False
                 Else
-                    ReDim Preserve sqlDataQuery(UBound(sqlDataQuery) + driver)
+                    ReDim Preserve sqlDataQuery(UBound(sqlDataQuery) + fieldCount)
                 End If
-                For i = 0 To driver - 1
+                For i = 0 To fieldCount - 1
                     sDBType = sqlData.GetDataTypeName(i)
                     If sDBType = "DATE" And Not sqlData.IsDBNull(i) Then
                         rValue = sqlData.GetDateTime(i)
