@@ -124,8 +124,8 @@ Public Class mainform
         If mySQLModule.DBQueryReader(stPackSearchA) Then
             ' sqlDataQuery is flat, with five values per row in SELECT order. For example, 15
             ' values give 3 rows, so dataCnt is 2.
-            Dim dataCnt As Short = (sqlDataQuery.Length / 5) - 1
-            Dim colCnt As Byte = 4
+            Dim dataCnt As Short = (sqlDataQuery.Length / PColCount) - 1
+            Dim colCnt As Byte = PColCount - 1
             Dim idx As Short = 0
             For i As Short = 0 To dataCnt
                 ' An upper bound of 4 gives five elements, one per dgvPack column.
@@ -157,8 +157,8 @@ Public Class mainform
                                                 " AND a.MAXIMUM_SN <> ''"
 
         If mySQLModule.DBQueryReader(stPackSearchM) Then
-            Dim dataCnt As Short = (sqlDataQuery.Length / 5) - 1
-            Dim colCnt As Byte = 4
+            Dim dataCnt As Short = (sqlDataQuery.Length / PColCount) - 1
+            Dim colCnt As Byte = PColCount - 1
             Dim idx As Short = 0
             For i As Short = 0 To dataCnt
                 Dim dataArr(colCnt) As String
@@ -251,8 +251,8 @@ Public Class mainform
         If mySQLModule.DBQueryReader(stSearchS) Then
             ' Three values per row, matching the three SELECT columns and the three dgvState
             ' columns.
-            Dim dataCntS As Short = (sqlDataQuery.Length / 3) - 1
-            Dim colCntS As Byte = 2
+            Dim dataCntS As Short = (sqlDataQuery.Length / SColCount) - 1
+            Dim colCntS As Byte = SColCount - 1
             Dim idxS As Short = 0
             For [iS] As Short = 0 To dataCntS
                 Dim dataArrS(colCntS) As String
