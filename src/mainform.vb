@@ -277,8 +277,8 @@ Public Class mainform
 
         If PackOk And StateOk Then
             Dim PackRcntC As Integer = dgvPack.Rows.Count - 2
+            Dim stateRcntC As Short = dgvState.Rows.Count - 2
             For rCntC As Integer = 0 To PackRcntC
-                Dim stateRcntC As Short = dgvState.Rows.Count - 2
                 Dim stBool As Boolean = True
                 For RCntC1 As Integer = stateRcntC To 0 Step -1
                     If dgvPack.Rows(rCntC).Cells(0).Value = dgvState.Rows(RCntC1).Cells(0).Value Then
